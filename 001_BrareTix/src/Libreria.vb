@@ -909,7 +909,7 @@ Public Class Libreria
     End Function
 
     Public Function FormatearMontoNumero(ByVal Monto As String) As String
-        Dim NumberFor As Globalization.NumberFormatInfo
+        Dim NumberFor As NumberFormatInfo
         ' Reads the text with Chilean conventions (dot groups, comma decimals) and writes it
         ' back with the server culture, so "1.234,5" is read as 1234.5. Text that does not
         ' parse is returned unchanged.
@@ -1249,7 +1249,7 @@ Public Class Libreria
                 ' conventions: "NUMERO" as a plain number, anything else as currency. On any
                 ' failure the input text is returned unchanged.
                 Entero = Val(Monto)
-                Dim NumberFor As Globalization.NumberFormatInfo
+                Dim NumberFor As NumberFormatInfo
                 NumberFor = New CultureInfo("es-CL", False).NumberFormat
                 If Tipo = "NUMERO" Then
                     Monto = Entero.ToString("N", NumberFor)
@@ -1317,7 +1317,7 @@ Public Class Libreria
 
     Public Function FormatearMontoEscritoXML(ByRef objXML As XmlDocument, ByVal NomParametro As String, Optional ByVal TipoFormato As String = "MONEDA") As String
         Dim Monto As Decimal
-        Dim NumberFor As Globalization.NumberFormatInfo
+        Dim NumberFor As NumberFormatInfo
         NumberFor = New CultureInfo("en-us", False).NumberFormat
         Try
             For Each oNodo As XmlNode In objXML.SelectNodes("//" & NomParametro)
