@@ -502,7 +502,7 @@ Public Class Libreria
         ObtRutParteNum = rut.Substring(0, rut.Length - 1)
     End Function
     Public Function ObtRutParteDV(ByVal rut As String) As String
-        ObtRutParteDV = rut.Substring(rut.Length - 2, 1)
+        ObtRutParteDV = rut.Substring(rut.Length - 1, 1)
     End Function
 
 
@@ -798,7 +798,7 @@ Public Class Libreria
     ''' </summary>
     Private Sub InsertCodeForDisableSubmit(ByVal Page As Page)
         Try
-            If Not Page.IsClientScriptBlockRegistered("PopUpWindowV10") Then
+            If Not Page.IsClientScriptBlockRegistered("DisableSubmitv10") Then
 
                 ' Generate the script block
                 Dim strJS As StringBuilder = New StringBuilder

@@ -264,7 +264,7 @@ Public Class Funciones
 
                     End If
                 Catch ex As Exception
-                    GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", "Orden con error : " & ex.Message & " Orden Numero:" & orden.ORD_NRO.Substring(0, pos))
+                    GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", "Orden con error : " & ex.Message & " Orden Numero:" & orden.ORD_NRO)
                 End Try
             Next
         Catch ex As Exception
