@@ -61,13 +61,7 @@ Public Class BaseAgencia
                 Case "BiztvsincDetOrdenPublicidad"
                     ' The procedure knows an order by its detail lines.
                     Dim detalles As List(Of DataRow) = Base.Filas("DetallesOrden", "ordID", Valor(p, "ordID"))
-                    If detalles.Count = 0 Then
-                        Dim errorOrden As New DataTable("Error")
-                        errorOrden.Columns.Add("cod_error")
-                        errorOrden.Columns.Add("gls_error")
-                        errorOrden.Rows.Add("1", "La orden " & Valor(p, "ordID") & " no tiene detalles")
-                        Return errorOrden
-                    End If
+                    If detalles.Count = 0 Then Return Tablas.UnaFila("Error", "cod_error gls_error", "1", "La orden " & Valor(p, "ordID") & " no tiene detalles")
                     Return Tablas.Seleccion("Detalles", detalles, ColumnasDetalle)
                 Case "BiztvsincOrdenPublicidad_status"
                     Dim version As List(Of DataRow) = Base.Tabla("Ordenes").Rows.Cast(Of DataRow)().Where(Function(f) IdOrden(f) = Valor(p, "Order_ID") AndAlso Tablas.Texto(f, "order_version") = Valor(p, "Order_version")).ToList()
@@ -78,9 +72,7 @@ Public Class BaseAgencia
                         Marcar(version, "noh_biztvMotivoRechazo", Valor(p, "noh_biztvMotivoRechazo"))
                     End If
                 Case "BiztvsincParrilla"
-                    Dim estado As New DataTable("Estado")
-                    estado.Columns.Add("status")
-                    estado.Rows.Add(If(GuardarParrilla(StrXMLDatos), "0", "1"))
+                    Dim estado As DataTable = Tablas.UnaFila("Estado", "status", If(GuardarParrilla(StrXMLDatos), "0", "1"))
                     Base.Guardar()
                     Return estado
                 Case "sp_SincronizaProgramas"

@@ -71,6 +71,18 @@ Public Class Tablas
     End Function
 
     ''' <summary>
+    ''' A result table of one row: the given columns with the given values.
+    ''' </summary>
+    Public Shared Function UnaFila(ByVal Nombre As String, ByVal Columnas As String, ByVal ParamArray Valores() As Object) As DataTable
+        Dim resultado As New DataTable(Nombre)
+        For Each columna As String In Columnas.Split(" "c)
+            resultado.Columns.Add(columna)
+        Next
+        resultado.Rows.Add(Valores)
+        Return resultado
+    End Function
+
+    ''' <summary>
     ''' A result table with the given columns taken from the given rows.
     ''' </summary>
     Public Shared Function Seleccion(ByVal Nombre As String, ByVal Filas As IEnumerable(Of DataRow), ByVal Columnas As String) As DataTable

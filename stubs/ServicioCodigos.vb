@@ -14,11 +14,7 @@ Public Class ServicioCodigos
         Dim p As XmlElement = parametros.DocumentElement
         Dim filas As IEnumerable(Of DataRow) = Base.Filas("Codigos", "tipocodigo", Valor(p, "tipocodigo"))
         If Not filas.Any() Then
-            Dim errores As New DataTable("Error")
-            errores.Columns.Add("cod_error")
-            errores.Columns.Add("gls_error")
-            errores.Rows.Add("1", "No existe el tipo de codigo " & Valor(p, "tipocodigo"))
-            EscribirDataSet(w, "TablasCodigosResult", errores)
+            EscribirDataSet(w, "TablasCodigosResult", Tablas.UnaFila("Error", "cod_error gls_error", "1", "No existe el tipo de codigo " & Valor(p, "tipocodigo")))
             Return
         End If
         ' NoVan: codes left out; SoloVan: the only codes that go; both comma separated.
