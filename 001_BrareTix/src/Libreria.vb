@@ -1339,11 +1339,11 @@ Public Class Libreria
                 transformacion1 = mtexto_ini + mtexto_ter + " PESOS "
 
                 Dim transformacion2 As String
-                ' The fractional digits are converted as their own whole number and labelled
-                ' CENTAVOS. A zero fraction adds nothing.
+                ' The fractional digits, padded to two (".5" is fifty), are converted as their
+                ' own whole number and labelled CENTAVOS. A zero fraction adds nothing.
                 If Split(Monto.ToString().Replace(".", ","), ",").Length > 1 Then
                     If Not (CInt(Split(Monto.ToString().Replace(".", ","), ",")(1)) = 0) Then
-                        mmonto_num = CDbl(Split(Monto.ToString().Replace(".", ","), ",")(1))
+                        mmonto_num = CDbl(Split(Monto.ToString().Replace(".", ","), ",")(1).PadRight(2, "0"c))
                         Genera_texto()
                         transformacion2 = mtexto_ini + mtexto_ter + " CENTAVOS"
                     Else

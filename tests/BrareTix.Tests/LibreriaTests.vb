@@ -116,9 +116,11 @@ Public Class LibreriaTests
     <Fact>
     Public Sub L4_MontoEnPalabras()
         Dim doc As New XmlDocument
-        doc.LoadXml("<pago><monto>1234.50</monto><monto>abc</monto></pago>")
+        doc.LoadXml("<pago><monto>1234.50</monto><monto>7.5</monto><monto>abc</monto></pago>")
         Assert.Equal("-1", Libreria.FormatearMontoEscritoXML(doc, "monto"))
         Assert.Equal("UN MIL DOSCIENTOS TREINTA Y CUATRO PESOS CINCUENTA CENTAVOS", doc.DocumentElement.FirstChild.InnerText)
+        ' One fractional digit is tenths: .5 is fifty centavos.
+        Assert.Equal("SIETE PESOS CINCUENTA CENTAVOS", doc.DocumentElement.ChildNodes(1).InnerText)
         Assert.Equal("UN MIL DOSCIENTOS TREINTA Y CUATRO|", EnPalabras(1234))
     End Sub
 
