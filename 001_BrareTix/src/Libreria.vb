@@ -16,9 +16,9 @@ Public Class Libreria
 
     ''' <summary>
     ''' Pads strText to intLen with strFillChar. With a one-character fill, Left on "AB", "0", 5
-    ''' gives "AB000" and Right gives "000AB". A longer fill is repeated intLen times, and on
-    ''' Left the remaining pad is wrapped in CDATA so it stays literal text in the XML. Text
-    ''' longer than intLen throws.
+    ''' gives "AB000", Right "000AB" and Center "0AB00". A longer fill is repeated intLen times,
+    ''' and on Left the remaining pad is wrapped in CDATA so it stays literal text in the XML.
+    ''' Text longer than intLen throws.
     ''' </summary>
     Private Function Converter(ByVal strText As String, ByVal strFillChar As String, ByVal intLen As Integer, ByVal enuAlign As _enuAlign) As String
         Dim Texto As String
@@ -43,6 +43,7 @@ Public Class Libreria
             Case _enuAlign.Right
                 Texto = Texto.Substring(0, CInt(intLen) - Len(strText)) & strText
             Case _enuAlign.Center
+                Texto = Texto.Substring(0, (intLen - Len(strText)) \ 2) & strText & Texto.Substring(0, intLen - Len(strText) - (intLen - Len(strText)) \ 2)
         End Select
 
         Return Texto
@@ -92,7 +93,7 @@ Public Class Libreria
                     ' others.
                     oNodo.InnerText = CDate(oNodo.InnerText).ToString("yyyyMMdd")
                 Catch ex As Exception
-                    oNodo.InnerText = "         "
+                    oNodo.InnerText = "        "
                 End Try
             Next
 

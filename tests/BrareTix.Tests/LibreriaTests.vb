@@ -156,7 +156,7 @@ Public Class LibreriaTests
         Assert.Equal("0", Libreria.FormatearMontoXML(x, "pago"))
         Assert.Equal("0", Libreria.FormatearFechaXML(x, "dia"))
         Assert.Equal("0", Libreria.FormatoCampoXML(x, "cod", 3, "0", "D"))
-        Assert.Equal("<doc><fila><gls_tipo_doc>FAC</gls_tipo_doc><fec>20261215</fec><fec2>         </fec2><nom_moneda>02</nom_moneda><nombre>AB000</nombre><monto>00001234</monto><cenID>   </cenID><rut>12.345.678-5</rut><track>ZZ</track><pago>1.235</pago><dia>15/12/2026</dia><cod>007</cod></fila></doc>", x.OuterXml)
+        Assert.Equal("<doc><fila><gls_tipo_doc>FAC</gls_tipo_doc><fec>20261215</fec><fec2>        </fec2><nom_moneda>02</nom_moneda><nombre>AB000</nombre><monto>00001234</monto><cenID>   </cenID><rut>12.345.678-5</rut><track>ZZ</track><pago>1.235</pago><dia>15/12/2026</dia><cod>007</cod></fila></doc>", x.OuterXml)
         ' The DataSet behind the document follows each change.
         Assert.Equal("FAC", x.DataSet.Tables(0).Rows(0)("gls_tipo_doc"))
 
