@@ -53,21 +53,20 @@ Public Class Service1
 
 
     Protected Overrides Sub OnStart(ByVal args() As String)
-        ' OnStart blocks here for 30 seconds, so the service stays in the starting state that
-        ' long.
-        System.Threading.Thread.Sleep(30000)
+        ' The service waits 30 seconds before its first tick without holding OnStart, so the
+        ' start is reported at once and a stop can be answered during the wait.
 
 
         Try
-            ' The first tick comes 10 seconds after start; the tick then switches to the
+            ' The first tick comes 30 + 10 seconds after start; the tick then switches to the
             ' configured interval.
-            Temporizador = New Timer(10000)
+            Temporizador = New Timer(30000 + 10000)
             Temporizador.Start()
         Catch ex As Exception
 
             OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", ex.Message.ToString & "" & ex.StackTrace)
 
-            Temporizador = New Timer(10000)
+            Temporizador = New Timer(30000 + 10000)
             Temporizador.Start()
 
         End Try

@@ -35,6 +35,15 @@ Public Class FuncionesTests
             File.Copy(Path.Combine(Entorno.Salida, archivo), Path.Combine(carpeta, archivo))
         Next
         File.Copy(Path.Combine(Entorno.Salida, "Ejecutor.exe.config"), Path.Combine(carpeta, "SWSolletoIntermedia.exe.config"))
+        ' A stop asked during the wait before the first tick is answered: OnStop runs and the host
+        ' ends normally, before any tick.
+        Using servicio As Process = Process.Start(New ProcessStartInfo("mono-service", "--no-daemon -d:" & carpeta & " -l:" & Path.Combine(carpeta, "lock0") & " SWSolletoIntermedia.exe") With {.UseShellExecute = False})
+            Thread.Sleep(3000)
+            Process.Start("kill", File.ReadAllText(Path.Combine(carpeta, "lock0")).Trim()).WaitForExit()
+            Assert.True(servicio.WaitForExit(10000))
+            Assert.Equal(0, servicio.ExitCode)
+        End Using
+        Assert.Equal("", Entorno.Log(carpeta))
         Dim inicio As DateTime = DateTime.Now
         Dim log As String = ""
         Using servicio As Process = Process.Start(New ProcessStartInfo("mono-service", "--no-daemon -d:" & carpeta & " -l:" & Path.Combine(carpeta, "lock") & " SWSolletoIntermedia.exe") With {.UseShellExecute = False})
@@ -60,7 +69,7 @@ Public Class FuncionesTests
         Next
         Dim ticks = lineas.Where(Function(l) l.Contains("] Se inicia el proceso del servicio.")).Select(hora).ToList()
         Dim fin As DateTime = lineas.Where(Function(l) l.Contains("] Se termina el proceso del servicio.")).Select(hora).First()
-        ' 30 s in OnStart and 10 s to the first tick; then the 5 s of SegundosMonitorear.
+        ' 30 + 10 s to the first tick; then the 5 s of SegundosMonitorear.
         Assert.InRange((ticks(0) - inicio).TotalSeconds, 38, 60)
         Assert.InRange((ticks(1) - fin).TotalSeconds, 4, 7)
         Assert.False(File.Exists(Path.Combine(carpeta, "Errores.txt")))
