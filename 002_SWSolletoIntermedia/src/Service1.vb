@@ -30,6 +30,8 @@ Public Class Service1
     Friend gSegundosMonitorear As String
     Private PathArchivo As String
     Private OBJ As Funciones
+    ' Set by OnStop so that a tick still running does not start the timer again.
+    Private Detenido As Boolean
 
     Public Sub New()
         MyBase.New()
@@ -75,6 +77,7 @@ Public Class Service1
 
     Protected Overrides Sub OnStop()
 
+        Detenido = True
         Temporizador.Stop()
 
     End Sub
@@ -83,7 +86,7 @@ Public Class Service1
     Private Sub Temporizador_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles Temporizador.Elapsed
 
         ' Disabled while the sync runs so ticks never overlap; setting Enabled back to True
-        ' restarts the full interval.
+        ' restarts the full interval, unless the service was stopped meanwhile.
         Temporizador.Enabled = False
         ' Short date with "-" and "/" stripped so it fits in a file name and gives one log file
         ' per day; the digit order follows the machine's culture.
@@ -133,16 +136,16 @@ Public Class Service1
                 OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", "Se termina el proceso del servicio.")
                 '**************************************************************************************************************************
 
-                Temporizador.Enabled = True
+                Temporizador.Enabled = Not Detenido
             Catch ex As Exception
                 OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", ex.Message.ToString)
-                Temporizador.Enabled = True
+                Temporizador.Enabled = Not Detenido
             End Try
 
 
         Catch ex As Exception
             OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", ex.Message.ToString)
-            Temporizador.Enabled = True
+            Temporizador.Enabled = Not Detenido
         End Try
     End Sub
 
