@@ -35,23 +35,26 @@ Public Class FuncionesTests
             File.Copy(Path.Combine(Entorno.Salida, archivo), Path.Combine(carpeta, archivo))
         Next
         File.Copy(Path.Combine(Entorno.Salida, "Ejecutor.exe.config"), Path.Combine(carpeta, "SWSolletoIntermedia.exe.config"))
+        ' The service as the README starts it, with the lock file named; a kill of its process stops it.
+        Dim iniciar = Function(Bloqueo As String) Process.Start(New ProcessStartInfo("mono-service", "--no-daemon -d:" & carpeta & " -l:" & Path.Combine(carpeta, Bloqueo) & " SWSolletoIntermedia.exe") With {.UseShellExecute = False})
+        Dim detener = Sub(Bloqueo As String) Process.Start("kill", File.ReadAllText(Path.Combine(carpeta, Bloqueo)).Trim()).WaitForExit()
         ' A stop asked during the wait before the first tick is answered: OnStop runs and the host
         ' ends normally, before any tick.
-        Using servicio As Process = Process.Start(New ProcessStartInfo("mono-service", "--no-daemon -d:" & carpeta & " -l:" & Path.Combine(carpeta, "lock0") & " SWSolletoIntermedia.exe") With {.UseShellExecute = False})
+        Using servicio As Process = iniciar("lock0")
             Thread.Sleep(3000)
-            Process.Start("kill", File.ReadAllText(Path.Combine(carpeta, "lock0")).Trim()).WaitForExit()
+            detener("lock0")
             Assert.True(servicio.WaitForExit(10000))
             Assert.Equal(0, servicio.ExitCode)
         End Using
         Assert.Equal("", Entorno.Log(carpeta))
         Dim inicio As DateTime = DateTime.Now
         Dim log As String = ""
-        Using servicio As Process = Process.Start(New ProcessStartInfo("mono-service", "--no-daemon -d:" & carpeta & " -l:" & Path.Combine(carpeta, "lock") & " SWSolletoIntermedia.exe") With {.UseShellExecute = False})
+        Using servicio As Process = iniciar("lock")
             Do While Text.RegularExpressions.Regex.Matches(log, "Se termina el proceso").Count < 2 AndAlso DateTime.Now < inicio.AddSeconds(120)
                 Thread.Sleep(1000)
                 log = Entorno.Log(carpeta)
             Loop
-            Process.Start("kill", File.ReadAllText(Path.Combine(carpeta, "lock")).Trim()).WaitForExit()
+            detener("lock")
             Assert.True(servicio.WaitForExit(30000))
         End Using
         ' Each tick logs every step, in order.
