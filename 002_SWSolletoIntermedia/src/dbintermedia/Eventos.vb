@@ -1,6 +1,96 @@
 Namespace dbintermedia
     
     ''' <summary>
+    ''' Completion data for the asynchronous order status change. The single return value sits in
+    ''' results(0).
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class CambiarEstadoOrdenCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+
+        Private results() As Object
+
+        ''' <summary>
+        ''' Friend, so only code in this assembly creates these objects. The array is stored by
+        ''' reference, not copied.
+        ''' </summary>
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+
+        Public ReadOnly Property Result() As Resultado
+            Get
+                ' Throws InvalidOperationException when the call was cancelled, and
+                ' TargetInvocationException wrapping Error when it failed. Check Error and
+                ' Cancelled first to read the outcome without an exception.
+                Me.RaiseExceptionIfNecessary
+                ' Reached only on success. A Nothing element comes back as Nothing, an element of
+                ' another type throws InvalidCastException, and an empty array throws
+                ' IndexOutOfRangeException.
+                Return CType(Me.results(0),Resultado)
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>
+    ''' Completion data for the asynchronous schedule status change. Result follows the same rules
+    ''' as CambiarEstadoOrdenCompletedEventArgs: it throws on cancel or error, otherwise it casts
+    ''' results(0).
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class CambiarEstadoParrillaCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+
+        Private results() As Object
+
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+
+        Public ReadOnly Property Result() As Resultado
+            Get
+                Me.RaiseExceptionIfNecessary
+                ' The cast passes Nothing through and throws InvalidCastException for any type
+                ' other than Resultado.
+                Return CType(Me.results(0),Resultado)
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>
+    ''' Completion data for the asynchronous spot status change. Result throws on cancel or error,
+    ''' otherwise it casts results(0) to Resultado.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class CambiarEstadoTemasCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+
+        Private results() As Object
+
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+
+        Public ReadOnly Property Result() As Resultado
+            Get
+                Me.RaiseExceptionIfNecessary
+                ' An empty results array throws IndexOutOfRangeException here. A Nothing element
+                ' is returned as Nothing.
+                Return CType(Me.results(0),Resultado)
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>
     ''' Event data passed to ConsultaProgramasCompletedEventHandler when an asynchronous
     ''' ConsultaProgramas call ends. DebuggerStepThrough makes the debugger step over these members.
     ''' DesignerCategory "code" keeps the designer from opening the class as a component.
@@ -205,51 +295,6 @@ Namespace dbintermedia
             End Get
         End Property
     End Class
-    
-    '''<remarks/>
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")>  _
-    Public Delegate Sub CambiarEstadoOrdenCompletedEventHandler(ByVal sender As Object, ByVal e As CambiarEstadoOrdenCompletedEventArgs)
-    
-    '''<remarks/>
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")>  _
-    Public Delegate Sub CambiarEstadoParrillaCompletedEventHandler(ByVal sender As Object, ByVal e As CambiarEstadoParrillaCompletedEventArgs)
-    
-    '''<remarks/>
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")>  _
-    Public Delegate Sub CambiarEstadoTemasCompletedEventHandler(ByVal sender As Object, ByVal e As CambiarEstadoTemasCompletedEventArgs)
-    
-    '''<remarks/>
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")>  _
-    Public Delegate Sub ConsultaProgramasCompletedEventHandler(ByVal sender As Object, ByVal e As ConsultaProgramasCompletedEventArgs)
-    
-    '''<remarks/>
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")>  _
-    Public Delegate Sub ConsultarEstadoOrdenesCompletedEventHandler(ByVal sender As Object, ByVal e As ConsultarEstadoOrdenesCompletedEventArgs)
-    
-    '''<remarks/>
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")>  _
-    Public Delegate Sub ConsultarEstadoParrillasCompletedEventHandler(ByVal sender As Object, ByVal e As ConsultarEstadoParrillasCompletedEventArgs)
-    
-    '''<remarks/>
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")>  _
-    Public Delegate Sub ConsultarEstadoTemasCompletedEventHandler(ByVal sender As Object, ByVal e As ConsultarEstadoTemasCompletedEventArgs)
-    
-    '''<remarks/>
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")>  _
-    Public Delegate Sub PublicarOrdenesCompletedEventHandler(ByVal sender As Object, ByVal e As PublicarOrdenesCompletedEventArgs)
-    
-    '''<remarks/>
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")>  _
-    Public Delegate Sub PublicarTemasCompletedEventHandler(ByVal sender As Object, ByVal e As PublicarTemasCompletedEventArgs)
-    
-    '''<remarks/>
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")>  _
-    Public Delegate Sub RegistrarClientesCompletedEventHandler(ByVal sender As Object, ByVal e As RegistrarClientesCompletedEventArgs)
-    
-End Namespace
-
-Namespace dbintermedia2
-    
     
     '''<remarks/>
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")>  _

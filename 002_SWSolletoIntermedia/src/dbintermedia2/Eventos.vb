@@ -10,6 +10,118 @@ Imports System.Xml.Serialization
 
 Namespace dbintermedia2
     
+    '''<summary>
+    '''Provide data for the 'PublicarOrdenesCompleted' event.
+    '''</summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class PublicarOrdenesCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        ''' <summary>
+        ''' Holds the reply as a one-slot object array. Result casts the slot to Resultado.
+        ''' </summary>
+        Private results() As Object
+        
+        ''' <summary>
+        ''' Friend, so only code in this assembly can build these arguments. The exception and
+        ''' cancel flag go to the base class, and Result checks them before it returns anything.
+        ''' </summary>
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            ' Keeps a reference to the caller's array, not a copy, so later changes to that array
+            ' show through Result.
+            Me.results = results
+        End Sub
+        
+        '''<summary>
+        '''The return value of the XML Web service method.
+        '''</summary>
+        Public ReadOnly Property Result() As Resultado
+            Get
+                ' Throws if the call failed or was cancelled. A stored error comes out wrapped in
+                ' a TargetInvocationException, and a cancel raises an InvalidOperationException. A
+                ' completion handler should read Error and Cancelled before Result, or catch here.
+                ' This check runs before the array is read so a failed call reports its own
+                ' exception rather than a cast or index error.
+                Me.RaiseExceptionIfNecessary
+                ' The reply value is in the first slot of the array passed to the constructor. A
+                ' Nothing slot returns Nothing with no error. A slot holding another type throws
+                ' InvalidCastException, and an empty array throws IndexOutOfRangeException.
+                Return CType(Me.results(0),Resultado)
+            End Get
+        End Property
+    End Class
+    
+    '''<summary>
+    '''Provide data for the 'ConsultaProgramasCompleted' event.
+    '''</summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class ConsultaProgramasCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        ''' <summary>
+        ''' Holds the reply as a one-slot object array. Result casts the slot to DataSet.
+        ''' </summary>
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        '''<summary>
+        '''The return value of the XML Web service method.
+        '''</summary>
+        Public ReadOnly Property Result() As System.Data.DataSet
+            Get
+                ' Same rule as the other results: a failed or cancelled call throws here instead
+                ' of returning a DataSet.
+                Me.RaiseExceptionIfNecessary
+                ' The tables and columns of this DataSet come from the reply itself, not from any
+                ' class here. Code reading it must check table and column names and whether they
+                ' are present.
+                Return CType(Me.results(0),System.Data.DataSet)
+            End Get
+        End Property
+    End Class
+    
+    '''<summary>
+    '''Provide data for the 'PublicarTemasCompleted' event.
+    '''</summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class PublicarTemasCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        ''' <summary>
+        ''' Holds the reply as a one-slot object array. Result casts the slot to Resultado.
+        ''' </summary>
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        '''<summary>
+        '''The return value of the XML Web service method.
+        '''</summary>
+        Public ReadOnly Property Result() As Resultado
+            Get
+                ' Read only after Error and Cancelled are clear; otherwise this throws.
+                Me.RaiseExceptionIfNecessary
+                ' Resultado carries ID, DESCRIPCION and Estado. The two numbers read as 0 when the
+                ' reply leaves them out, so a 0 does not prove the service sent one.
+                Return CType(Me.results(0),Resultado)
+            End Get
+        End Property
+    End Class
+    
     <System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483"),  _
      System.ComponentModel.DesignerCategoryAttribute("code")>  _
@@ -191,5 +303,45 @@ Namespace dbintermedia2
             End Get
         End Property
     End Class
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")>  _
+    Public Delegate Sub CambiarEstadoOrdenCompletedEventHandler(ByVal sender As Object, ByVal e As CambiarEstadoOrdenCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")>  _
+    Public Delegate Sub CambiarEstadoParrillaCompletedEventHandler(ByVal sender As Object, ByVal e As CambiarEstadoParrillaCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")>  _
+    Public Delegate Sub CambiarEstadoTemasCompletedEventHandler(ByVal sender As Object, ByVal e As CambiarEstadoTemasCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")>  _
+    Public Delegate Sub ConsultaProgramasCompletedEventHandler(ByVal sender As Object, ByVal e As ConsultaProgramasCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")>  _
+    Public Delegate Sub ConsultarEstadoOrdenesCompletedEventHandler(ByVal sender As Object, ByVal e As ConsultarEstadoOrdenesCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")>  _
+    Public Delegate Sub ConsultarEstadoParrillasCompletedEventHandler(ByVal sender As Object, ByVal e As ConsultarEstadoParrillasCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")>  _
+    Public Delegate Sub ConsultarEstadoTemasCompletedEventHandler(ByVal sender As Object, ByVal e As ConsultarEstadoTemasCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")>  _
+    Public Delegate Sub PublicarOrdenesCompletedEventHandler(ByVal sender As Object, ByVal e As PublicarOrdenesCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")>  _
+    Public Delegate Sub PublicarTemasCompletedEventHandler(ByVal sender As Object, ByVal e As PublicarTemasCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")>  _
+    Public Delegate Sub RegistrarClientesCompletedEventHandler(ByVal sender As Object, ByVal e As RegistrarClientesCompletedEventArgs)
     
 End Namespace
