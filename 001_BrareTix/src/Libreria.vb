@@ -36,12 +36,12 @@ Public Class Libreria
                 If strFillChar.Length > 1 Then
                     ' One fill unit is removed per character of strText. Example: fill "ab",
                     ' intLen 4 and text "xy" leave "abab" inside the CDATA.
-                    Texto = strText & "<![CDATA[" & Texto.Substring(CInt(Len(strText) * Len(strFillChar))) & "]]>"
+                    Texto = strText & "<![CDATA[" & Texto.Substring(Len(strText) * Len(strFillChar)) & "]]>"
                 Else
                     Texto = strText & Texto.Substring(Len(strText))
                 End If
             Case _enuAlign.Right
-                Texto = Texto.Substring(0, CInt(intLen) - Len(strText)) & strText
+                Texto = Texto.Substring(0, intLen - Len(strText)) & strText
             Case _enuAlign.Center
                 Texto = Texto.Substring(0, (intLen - Len(strText)) \ 2) & strText & Texto.Substring(0, intLen - Len(strText) - (intLen - Len(strText)) \ 2)
         End Select
@@ -234,8 +234,6 @@ Public Class Libreria
         Dim num As String = If(Rut.Length > 0, Rut.Substring(0, Rut.Length - 1), "")
         Dim mult As String
         Dim sum As String
-        Dim f As Integer
-        Dim resto As Integer
         Dim largoRut, largoMult As String
         Dim result, i, multiplicador As Integer
         Dim SubRut, SubMult As String
@@ -302,12 +300,7 @@ Public Class Libreria
         Rut = Rut.Trim
         Rut = Rut.Replace("-", "")
         Rut = Rut.Replace(".", "")
-        Dim Rutx As String = Rut
-        Dim DvEntrada As String
         Dim mult As String
-        Dim sum As Integer
-        Dim f As Integer
-        Dim resto As Integer
         Dim largoRut, largoMult As String
         Dim result, i, multiplicador As Integer
         Dim SubRut, SubMult As String
@@ -317,8 +310,8 @@ Public Class Libreria
         If Rut = "0" Or Rut = "" Then
             Return ""
         End If
-        If IsNumeric(Rutx) Then
-            If Rutx = 0 Then
+        If IsNumeric(Rut) Then
+            If Rut = 0 Then
                 Return ""
             End If
         Else
@@ -328,13 +321,13 @@ Public Class Libreria
         mult = "765432765432"
 
         'para obtener el largo para la iteracion 
-        largoRut = Rutx.Length
+        largoRut = Rut.Length
         largoMult = mult.Length
         result = 0
         ' Bodies longer than 12 digits make the weight index negative and Substring throws.
         For i = 1 To largoRut
             'obtiene cada uno de los digitos del rut
-            SubRut = Rutx.Substring(largoRut - i, 1)
+            SubRut = Rut.Substring(largoRut - i, 1)
             'obtiene cada uno de los factores de multiplicación
             SubMult = mult.Substring(largoMult - i, 1)
             'en result va almacenando los resultados de la multiplicación
@@ -435,10 +428,8 @@ Public Class Libreria
                 Return "0"
             End If
         Catch ex As Exception
-            Dim Objerror As Exception
-            Objerror = ex
-            GlsError = Objerror.Message
-            SrcError = Objerror.Source
+            GlsError = ex.Message
+            SrcError = ex.Source
             WsError = "Pre_Gartebex_Libreria.dll"
             MetError = "RevisaErrores"
 
@@ -1115,13 +1106,9 @@ Public Class Libreria
         Param.Agregar("met_error", met_error)
 
 
-        Dim XmlPrueba As String
         ' The XML text is read back with ReadXml so that the DataSet infers its table from the
         ' element names.
-        XmlPrueba = Param.GeneraXML("error").InnerXml
-        Dim objStrXml As New StringBuilder(XmlPrueba)
-
-        Dim objStrReader As New StringReader(objStrXml.ToString)
+        Dim objStrReader As New StringReader(Param.GeneraXML("error").InnerXml)
         Dim DsX As New DataSet
         DsX.ReadXml(objStrReader)
         Return DsX
@@ -1136,11 +1123,7 @@ Public Class Libreria
         Param.Agregar("ws_error", ws_error)
         Param.Agregar("met_error", met_error)
 
-        Dim XmlPrueba As String
-        XmlPrueba = Param.GeneraXML("error").InnerXml
-        Dim objStrXml As New StringBuilder(XmlPrueba)
-
-        Dim objStrReader As New StringReader(objStrXml.ToString)
+        Dim objStrReader As New StringReader(Param.GeneraXML("error").InnerXml)
         Dim DsX As New DataSet
         DsX.ReadXml(objStrReader)
         Return DsX
@@ -1163,11 +1146,7 @@ Public Class Libreria
             Param.Agregar("met_error", "LimpiarContextoSesion")
 
 
-            Dim XmlPrueba As String
-            XmlPrueba = Param.GeneraXML("error").InnerXml
-            Dim objStrXml As New StringBuilder(XmlPrueba)
-
-            Dim objStrReader As New StringReader(objStrXml.ToString)
+            Dim objStrReader As New StringReader(Param.GeneraXML("error").InnerXml)
             Dim DsX As New DataSet
             DsX.ReadXml(objStrReader)
 
@@ -1176,12 +1155,10 @@ Public Class Libreria
     End Function
     Public Function FormatearMontoDocXML(ByRef objXML As XmlDocument, ByVal NomParametro As String, Optional ByVal TipoFormato As String = "MONEDA") As String
         Try
-            Dim Tipo As String
             For Each oNodo As XmlNode In objXML.SelectNodes("//" & NomParametro)
-                Tipo = TipoFormato
                 ' Unknown TipoFormato values fall back to currency formatting, the same as
                 ' "MONEDA".
-                Select Case Tipo
+                Select Case TipoFormato
                     Case "MONTO"
                         oNodo.InnerText = FormatearMonto(oNodo.InnerText)
                         ' FormatearMonto returns "" for amounts that round to zero, so they
@@ -1214,7 +1191,7 @@ Public Class Libreria
         Try
 
             For Each oNodo As XmlNode In objXML.SelectNodes("//" & NomParametro)
-                fecha = oNodo.InnerText.ToString
+                fecha = oNodo.InnerText
                 ' OrElse sends blanks to "" before the numeric comparison, and a zero date
                 ' also becomes "". A value that is neither blank nor numeric makes the
                 ' comparison throw, and the call returns "-1" with earlier nodes already
