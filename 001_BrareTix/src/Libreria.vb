@@ -1356,11 +1356,11 @@ Public Class Libreria
     Private grupo As String
     Private texto As String
 
-    Private X1(9) As String
-    Private X2(9) As String
-    Private X3(9) As String
-    Private X4(5) As String
-    Private X0(3) As String
+    Private Centenas(9) As String
+    Private Decenas(9) As String
+    Private Unidades(9) As String
+    Private Especiales(5) As String
+    Private Terminaciones(3) As String
 
     '   conversor de cifras a letras
 #Region "Subrutina que genera el texto de la cifra"
@@ -1378,8 +1378,8 @@ Public Class Libreria
         monto_car = Format(mmonto_num, "000000000000.00")
         ' The 12 integer digits of monto_car are read as four groups of three, highest first.
         ' Group 1 is thousands of millions, group 2 millions, group 3 thousands and group 4
-        ' units, which is why X0(1) and X0(3) are both MIL. Example: 5000000000 gives "CINCO
-        ' MIL MILLONES".
+        ' units, which is why Terminaciones(1) and Terminaciones(3) are both MIL. Example:
+        ' 5000000000 gives "CINCO MIL MILLONES".
         For contador = 1 To 4
             'separa el monto en 4 grupos y los trabaja
             grupo = Mid(monto_car, contador * 3 - 2, 3)
@@ -1399,7 +1399,7 @@ Public Class Libreria
                 ' MILLON is added after group 2 even when that group is zero, as long as the
                 ' first group is not. Without it, 5000000000 would lose the word for millions.
                 If vale = True Or (contador = 2 And Left(monto_car, 6) <> "000000") Then
-                    texto = texto & " " & X0(contador)
+                    texto = texto & " " & Terminaciones(contador)
                 End If
             End If
             'situaciones excepcionales
@@ -1438,8 +1438,8 @@ Public Class Libreria
         'genera y guarda el texto de los digitos de las centenas
         If numero1 <> 0 Then
             'centenas
-            texto = texto & " " & X1(numero1)
-            ' X1 holds stems that are completed here: 100 gives "CIEN", 150 gives "CIENTO
+            texto = texto & " " & Centenas(numero1)
+            ' Centenas holds stems that are completed here: 100 gives "CIEN", 150 gives "CIENTO
             ' CINCUENTA", 500 gives "QUINIENTOS" and 700 gives "SETECIENTOS".
             If numero1 <> 1 Then
                 texto = texto & "IENTOS"
@@ -1461,11 +1461,11 @@ Public Class Libreria
         If numero2 <> 0 Then
             'decenas
             If numero2 = 1 And numero3 <> 0 Then
-                ' 11 to 15 come from X4. 16 to 19 are built as DIECI plus the unit with no
-                ' space, for example "DIECISEIS".
+                ' 11 to 15 come from Especiales. 16 to 19 are built as DIECI plus the unit with
+                ' no space, for example "DIECISEIS".
                 If numero3 < 6 Then
                     'ONCE - QUINCE
-                    texto = texto & " " & X4(numero3)
+                    texto = texto & " " & Especiales(numero3)
                 Else
                     'DIECI...
                     texto = texto & " DIECI"
@@ -1474,16 +1474,16 @@ Public Class Libreria
                 End If
             Else
                 ' 21 to 29 are written as one word, for example "VEINTIUN". 10 and 20 on their
-                ' own fall through to X2 as "DIEZ" and "VEINTE".
+                ' own fall through to Decenas as "DIEZ" and "VEINTE".
                 If numero2 = 2 And numero3 <> 0 Then
                     'VEINTI...
                     texto = texto & " VEINTI"
                     separa = False
                     Unidad()
                 Else
-                    texto = texto & " " & X2(numero2)
-                    ' From 30 upward X2 holds a stem that needs NTA: "TREI" becomes "TREINTA"
-                    ' and "SETE" becomes "SETENTA".
+                    texto = texto & " " & Decenas(numero2)
+                    ' From 30 upward Decenas holds a stem that needs NTA: "TREI" becomes
+                    ' "TREINTA" and "SETE" becomes "SETENTA".
                     If numero2 > 2 Then
                         'TREINTA/SESENTA...
                         texto = texto & "NTA"
@@ -1511,7 +1511,7 @@ Public Class Libreria
             If separa = True Then
                 texto = texto & " "
             End If
-            texto = texto & X3(numero3)
+            texto = texto & Unidades(numero3)
         End If
 
     End Sub
@@ -1521,50 +1521,50 @@ Public Class Libreria
     Private Sub Llena_arreglos()
 
         'las centenas
-        X1(1) = "CIEN"
-        X1(2) = "DOSC"
-        X1(3) = "TRESC"
-        X1(4) = "CUATROC"
-        X1(5) = "QUIN"
-        X1(6) = "SEISC"
-        X1(7) = "SETEC"
-        X1(8) = "OCHOC"
-        X1(9) = "NOVEC"
+        Centenas(1) = "CIEN"
+        Centenas(2) = "DOSC"
+        Centenas(3) = "TRESC"
+        Centenas(4) = "CUATROC"
+        Centenas(5) = "QUIN"
+        Centenas(6) = "SEISC"
+        Centenas(7) = "SETEC"
+        Centenas(8) = "OCHOC"
+        Centenas(9) = "NOVEC"
 
         'las decenas
-        X2(1) = "DIEZ"
-        X2(2) = "VEINTE"
-        X2(3) = "TREI"
-        X2(4) = "CUARE"
-        X2(5) = "CINCUE"
-        X2(6) = "SESE"
-        X2(7) = "SETE"
-        X2(8) = "OCHE"
-        X2(9) = "NOVE"
+        Decenas(1) = "DIEZ"
+        Decenas(2) = "VEINTE"
+        Decenas(3) = "TREI"
+        Decenas(4) = "CUARE"
+        Decenas(5) = "CINCUE"
+        Decenas(6) = "SESE"
+        Decenas(7) = "SETE"
+        Decenas(8) = "OCHE"
+        Decenas(9) = "NOVE"
 
         'las unidades
-        X3(1) = "UN"
-        X3(2) = "DOS"
-        X3(3) = "TRES"
-        X3(4) = "CUATRO"
-        X3(5) = "CINCO"
-        X3(6) = "SEIS"
-        X3(7) = "SIETE"
-        X3(8) = "OCHO"
-        X3(9) = "NUEVE"
+        Unidades(1) = "UN"
+        Unidades(2) = "DOS"
+        Unidades(3) = "TRES"
+        Unidades(4) = "CUATRO"
+        Unidades(5) = "CINCO"
+        Unidades(6) = "SEIS"
+        Unidades(7) = "SIETE"
+        Unidades(8) = "OCHO"
+        Unidades(9) = "NUEVE"
 
 
         'los especiales
-        X4(1) = "ONCE"
-        X4(2) = "DOCE"
-        X4(3) = "TRECE"
-        X4(4) = "CATORCE"
-        X4(5) = "QUINCE"
+        Especiales(1) = "ONCE"
+        Especiales(2) = "DOCE"
+        Especiales(3) = "TRECE"
+        Especiales(4) = "CATORCE"
+        Especiales(5) = "QUINCE"
 
         'los generadores del texto de terminación
-        X0(1) = "MIL"
-        X0(2) = "MILLON"
-        X0(3) = "MIL"
+        Terminaciones(1) = "MIL"
+        Terminaciones(2) = "MILLON"
+        Terminaciones(3) = "MIL"
 
     End Sub
 #End Region
