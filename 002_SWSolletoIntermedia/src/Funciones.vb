@@ -341,7 +341,7 @@ Public Class Funciones
         Dim dst As DataSet
         Dim resultadoparrilla As dbintermedia.Respuesta_Parrilla
         Dim wsservicio As dbintermedia.Service
-        Dim as2002 As XmlSerializer
+        Dim serializador As XmlSerializer
         Dim sw As System.IO.StringWriter
         Dim doc As XmlDocument
         Try
@@ -358,8 +358,8 @@ Public Class Funciones
                 For i = 0 To resultadoparrilla.parrillas.Length - 1
                     sw = New System.IO.StringWriter
                     doc = New XmlDocument
-                    as2002 = New XmlSerializer(resultadoparrilla.parrillas(i).GetType)
-                    as2002.Serialize(sw, resultadoparrilla.parrillas(i))
+                    serializador = New XmlSerializer(resultadoparrilla.parrillas(i).GetType)
+                    serializador.Serialize(sw, resultadoparrilla.parrillas(i))
                     ' StringWriter always declares utf-16. The declaration text is rewritten
                     ' before the XML reaches the procedure.
                     doc.InnerXml = sw.ToString().Replace("encoding=""utf-16""", "encoding=""iso-8859-1""")
