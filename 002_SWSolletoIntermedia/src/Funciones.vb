@@ -17,8 +17,8 @@ Public Class Funciones
     ''' </summary>
     Private IDInitiative As Integer = CType(System.Configuration.ConfigurationSettings.AppSettings.Get("IDInitiative"), Integer)
     Private IDFCB As Integer = CType(System.Configuration.ConfigurationSettings.AppSettings.Get("IDFCB"), Integer)
-    Private FCB As String = CType(System.Configuration.ConfigurationSettings.AppSettings.Get("FCB"), String)
-    Private PathArchivo As String = CType(System.Configuration.ConfigurationSettings.AppSettings.Get("Archivolog"), String)
+    Private FCB As String = System.Configuration.ConfigurationSettings.AppSettings.Get("FCB")
+    Private PathArchivo As String = System.Configuration.ConfigurationSettings.AppSettings.Get("Archivolog")
     Private Param As New BrareTix.Parametros
     Private fecha As String
     Private objErrores As New BrareTix.Errores
@@ -26,8 +26,8 @@ Public Class Funciones
     ''' Extra data logging happens only when this is exactly "SI"; the comparison is
     ''' case-sensitive.
     ''' </summary>
-    Private RevisaDatos As String = CType(System.Configuration.ConfigurationSettings.AppSettings.Get("RevisaDatos"), String)
-    Private BASESOLLETO As String = CType(System.Configuration.ConfigurationSettings.AppSettings.Get("BASESOLLETO"), String)
+    Private RevisaDatos As String = System.Configuration.ConfigurationSettings.AppSettings.Get("RevisaDatos")
+    Private BASESOLLETO As String = System.Configuration.ConfigurationSettings.AppSettings.Get("BASESOLLETO")
     Private objconn As New Coneccion
     ''' <summary>
     ''' Reads pending orders from the agency database, attaches each order's detail lines and
@@ -51,7 +51,6 @@ Public Class Funciones
         Dim resultado As dbintermedia.Resultado
         Dim wsServicios As dbintermedia.Service
         Dim ordendetalles() As dbintermedia.DetalleOrden
-        Dim cont As Integer
         Dim Agencia As dbintermedia.Agencia
         Dim cliente As dbintermedia.cliente
         Dim pos As Integer
@@ -65,15 +64,15 @@ Public Class Funciones
             parametros = New BrareTix.Parametros
             ' The two markers bracket the header query, so the log shows whether that call
             ' returned.
-            GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", " Antes de Caer")
+            GrabarLog(PathArchivo & "Log_" & fecha & ".txt", " Antes de Caer")
             dst = objconn.executeSPDatos("BiztvsincOrdenPublicidad", "", BASESOLLETO)
-            GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", " Despues de Caer")
+            GrabarLog(PathArchivo & "Log_" & fecha & ".txt", " Despues de Caer")
 
             If RevisaDatos = "SI" Then
-                GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", " Estado FCB: " & FCB)
+                GrabarLog(PathArchivo & "Log_" & fecha & ".txt", " Estado FCB: " & FCB)
                 ' This logs the full XML of every pending order, which can make the file
                 ' large.
-                GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", " Ordenes SolleTo: " & dst.GetXml)
+                GrabarLog(PathArchivo & "Log_" & fecha & ".txt", " Ordenes SolleTo: " & dst.GetXml)
             End If
 
             For i = 0 To dst.Tables(0).Rows.Count - 1
@@ -167,7 +166,6 @@ Public Class Funciones
                     orden.COMPANIA = CInt(dst.Tables(0).Rows(i).Item("COMPANIA").ToString)
                     orden.CONTROL_ESTADO = "1"
 
-                    cont = 0
                     ordendetalles = Nothing
                     ' The order number must contain at least one "-": the text before the last
                     ' "-" is the order ID sent to the detail and status procedures. For
@@ -186,8 +184,8 @@ Public Class Funciones
                         ' to the detail count. With zero detail rows, ReDim with -1 gives an
                         ' empty array and the order is published with no details.
                         ReDim Preserve ordendetalles(contorden - 1)
-                        GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", " Orden Numero para detalles: " & orden.ORD_NRO.Substring(0, pos))
-                        GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", " detalles: " & ds.GetXml)
+                        GrabarLog(PathArchivo & "Log_" & fecha & ".txt", " Orden Numero para detalles: " & orden.ORD_NRO.Substring(0, pos))
+                        GrabarLog(PathArchivo & "Log_" & fecha & ".txt", " detalles: " & ds.GetXml)
                         For x = 0 To ds.Tables(0).Rows.Count - 1
                             detallesorden = New dbintermedia.DetalleOrden
                             tema = New dbintermedia.Tema
@@ -222,7 +220,7 @@ Public Class Funciones
 
                             detallesorden.DET_ORD_VALOR = CLng(ds.Tables(0).Rows(x).Item("DET_ORD_VALOR"))
                             ' Location is always sent as 0.
-                            detallesorden.DET_ORD_UBICACION = CLng("0")
+                            detallesorden.DET_ORD_UBICACION = 0
                             ordendetalles(x) = detallesorden
                         Next
                         orden.Detalles = ordendetalles
@@ -230,14 +228,14 @@ Public Class Funciones
 
                         resultado = wsServicios.PublicarOrdenes(orden)
                         If RevisaDatos = "SI" Then
-                            GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", " Ordenes SolleTo retorno base intermedia: " & resultado.DESCRIPCION & " - estado " & CType(resultado.Estado, String) & " orden numero: " & orden.ORD_NRO.Substring(0, pos))
+                            GrabarLog(PathArchivo & "Log_" & fecha & ".txt", " Ordenes SolleTo retorno base intermedia: " & resultado.DESCRIPCION & " - estado " & resultado.Estado & " orden numero: " & orden.ORD_NRO.Substring(0, pos))
                         End If
                         ' Estado "0" is the only success value. Only then is this order
                         ' version marked in the agency database; any other result leaves its
                         ' status as it was.
-                        If CStr(resultado.Estado) = "0" Then
+                        If resultado.Estado = 0 Then
                             If RevisaDatos = "SI" Then
-                                GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", " Va a la base SolleTo " & orden.ORD_NRO)
+                                GrabarLog(PathArchivo & "Log_" & fecha & ".txt", " Va a la base SolleTo " & orden.ORD_NRO)
                             End If
                             parametros.Limpiar()
                             parametros.Agregar("Order_ID", orden.ORD_NRO.Substring(0, pos))
@@ -256,19 +254,19 @@ Public Class Funciones
                                 parametros.Agregar("Order_version", dst.Tables(0).Rows(i).Item("order_version").ToString)
                                 objconn.executeSPDatos("BiztvsincOrdenPublicidad_status", parametros.GeneraDocXML("ORDEN"), BASESOLLETO)
                             Else
-                                GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", " No registra Orden Base Intermedia: " & resultado.DESCRIPCION & " Orden Numero:" & orden.ORD_NRO.Substring(0, pos))
+                                GrabarLog(PathArchivo & "Log_" & fecha & ".txt", " No registra Orden Base Intermedia: " & resultado.DESCRIPCION & " Orden Numero:" & orden.ORD_NRO.Substring(0, pos))
                             End If
                         End If
                     Else
-                        GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", "No coinciden los detalles de la orden: " & orden.ORD_NRO.ToString)
+                        GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "No coinciden los detalles de la orden: " & orden.ORD_NRO)
 
                     End If
                 Catch ex As Exception
-                    GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", "Orden con error : " & ex.Message & " Orden Numero:" & orden.ORD_NRO)
+                    GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Orden con error : " & ex.Message & " Orden Numero:" & orden.ORD_NRO)
                 End Try
             Next
         Catch ex As Exception
-            GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", "Error Busca Ordenes SolleTo: " & ex.Message)
+            GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Error Busca Ordenes SolleTo: " & ex.Message)
         End Try
     End Sub
 
@@ -280,7 +278,6 @@ Public Class Funciones
         Dim i As Integer
         Dim parametros As BrareTix.Parametros
         Dim dst As DataSet
-        Dim dse As DataSet
         fecha = FormatDateTime(Now, DateFormat.ShortDate).Replace("-", "").Replace("/", "")
         Dim wsServicios As dbintermedia.Service
         Try
@@ -303,12 +300,12 @@ Public Class Funciones
                     parametros.Agregar("PRG_TITULO", dst.Tables(0).Rows(i).Item("PRG_TITULO").ToString)
                     parametros.Agregar("PRG_COMENTARIOS", dst.Tables(0).Rows(i).Item("PRG_COMENTARIOS").ToString)
                     parametros.Agregar("PRG_LOGO", dst.Tables(0).Rows(i).Item("PRG_LOGO").ToString)
-                    dse = objconn.executeSPDatos("sp_SincronizaProgramas", parametros.GeneraDocXML("programa"), BASESOLLETO)
+                    objconn.executeSPDatos("sp_SincronizaProgramas", parametros.GeneraDocXML("programa"), BASESOLLETO)
 
                 Next
             End If
         Catch ex As Exception
-            GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", "Error Programas: " & ex.Message)
+            GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Error Programas: " & ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -319,12 +316,10 @@ Public Class Funciones
         fecha = FormatDateTime(Now, DateFormat.ShortDate).Replace("-", "").Replace("/", "")
         Try
             Dim wsservicio As New dbintermedia.Service
-            Dim consulta As New dbintermedia.Consulta
-            Dim resultado As dbintermedia.Resultado
-            resultado = wsservicio.CambiarEstadoTemas(tema)
+            wsservicio.CambiarEstadoTemas(tema)
 
         Catch ex As Exception
-            GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", "Error Busca Parrillas: " & ex.Message)
+            GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Error Busca Parrillas: " & ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -346,7 +341,6 @@ Public Class Funciones
         Dim doc As XmlDocument
         Try
             wsservicio = New dbintermedia.Service
-            resultadoparrilla = New dbintermedia.Respuesta_Parrilla
             consulta = New dbintermedia.Consulta
             parametros = New BrareTix.Parametros
 
@@ -365,7 +359,7 @@ Public Class Funciones
                     doc.InnerXml = sw.ToString().Replace("encoding=""utf-16""", "encoding=""iso-8859-1""")
                     ' The tempuri namespace is stripped so the elements reach
                     ' BiztvsincParrilla without a namespace.
-                    doc.InnerXml = doc.InnerXml.ToString().Replace("xmlns=""http://tempuri.org/""", "")
+                    doc.InnerXml = doc.InnerXml.Replace("xmlns=""http://tempuri.org/""", "")
                     dst = objconn.executeSPDatosText("BiztvsincParrilla", doc.OuterXml, BASESOLLETO)
 
                     ' The procedure must return at least one row with a "status" column. Only
@@ -376,11 +370,11 @@ Public Class Funciones
                     End If
                 Next
             Catch ex As Exception
-                GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", "Error Busca Parrillas: " & ex.Message)
+                GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Error Busca Parrillas: " & ex.Message)
             End Try
 
         Catch ex As Exception
-            GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", "Error Busca Parrillas: " & ex.Message)
+            GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Error Busca Parrillas: " & ex.Message)
         End Try
     End Sub
 
@@ -392,7 +386,6 @@ Public Class Funciones
     Public Sub Registrar_TEMA()
         fecha = FormatDateTime(Now, DateFormat.ShortDate).Replace("-", "").Replace("/", "")
         Dim i As Integer
-        Dim resultadoWS As String
         Dim wsServicios = New dbintermedia.Service
         ' The cliente and Agencia instances are shared by every tema; their fields are
         ' overwritten on each row.
@@ -403,7 +396,7 @@ Public Class Funciones
         Try
             Dim dst As DataSet = objconn.executeSPDatos("BiztvsincTemas", "", BASESOLLETO)
             If RevisaDatos = "SI" Then
-                GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", " Temas SolleTo:  -" & dst.GetXml)
+                GrabarLog(PathArchivo & "Log_" & fecha & ".txt", " Temas SolleTo:  -" & dst.GetXml)
             End If
 
             For i = 0 To dst.Tables(0).Rows.Count - 1
@@ -437,14 +430,13 @@ Public Class Funciones
 
                         objconn.executeSPDatos("BiztvsincTemas_status", parametros.GeneraDocXML("TEMA"), BASESOLLETO)
                     End If
-                    resultadoWS = resultado.DESCRIPCION
-                    GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", resultadoWS & " -- Equivalencia Tema -- " & dst.Tables(0).Rows(i).Item("EQUIVALENCIA").ToString)
+                    GrabarLog(PathArchivo & "Log_" & fecha & ".txt", resultado.DESCRIPCION & " -- Equivalencia Tema -- " & dst.Tables(0).Rows(i).Item("EQUIVALENCIA").ToString)
                 Catch ex As Exception
-                    GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", "Error Registrar tema: " & ex.Message & " -- Equivalencia  -- " & dst.Tables(0).Rows(i).Item("EQUIVALENCIA").ToString)
+                    GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Error Registrar tema: " & ex.Message & " -- Equivalencia  -- " & dst.Tables(0).Rows(i).Item("EQUIVALENCIA").ToString)
                 End Try
             Next
         Catch ex As Exception
-            GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", "Error Tema: " & ex.Message)
+            GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Error Tema: " & ex.Message)
         End Try
     End Sub
 
@@ -456,12 +448,10 @@ Public Class Funciones
         Try
 
             Dim wsservicio As New dbintermedia.Service
-            Dim consulta As New dbintermedia.Consulta
-            Dim resultado As dbintermedia.Resultado
 
-            resultado = wsservicio.CambiarEstadoOrden(orden)
+            wsservicio.CambiarEstadoOrden(orden)
         Catch ex As Exception
-            GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", "Error Cambiar Estado Orden: " & ex.Message)
+            GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Error Cambiar Estado Orden: " & ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -493,8 +483,8 @@ Public Class Funciones
                 parametros.Agregar("ORD_ESTADO", resultadoOrden.Ordenes(i).ORD_ESTADO)
                 ' The explanation is cut to its first 499 characters. A 600-character text is
                 ' stored as characters 0 to 498.
-                If resultadoOrden.Ordenes(i).EXPLICACION.ToString.Length > 499 Then
-                    parametros.Agregar("noh_biztvMotivoRechazo", resultadoOrden.Ordenes(i).EXPLICACION.ToString.Substring(0, 499))
+                If resultadoOrden.Ordenes(i).EXPLICACION.Length > 499 Then
+                    parametros.Agregar("noh_biztvMotivoRechazo", resultadoOrden.Ordenes(i).EXPLICACION.Substring(0, 499))
                 Else
                     parametros.Agregar("noh_biztvMotivoRechazo", resultadoOrden.Ordenes(i).EXPLICACION)
                 End If
@@ -515,8 +505,8 @@ Public Class Funciones
                 parametros.Agregar("Order_ID", resultadoOrden.Ordenes(i).ORD_NRO.Substring(0, resultadoOrden.Ordenes(i).ORD_NRO.LastIndexOf("-")))
                 parametros.Agregar("Order_version", resultadoOrden.Ordenes(i).ORD_NRO.Substring(resultadoOrden.Ordenes(i).ORD_NRO.LastIndexOf("-") + 1))
                 parametros.Agregar("ORD_ESTADO", resultadoOrden.Ordenes(i).ORD_ESTADO)
-                If resultadoOrden.Ordenes(i).EXPLICACION.ToString.Length > 499 Then
-                    parametros.Agregar("noh_biztvMotivoRechazo", resultadoOrden.Ordenes(i).EXPLICACION.ToString.Substring(0, 499))
+                If resultadoOrden.Ordenes(i).EXPLICACION.Length > 499 Then
+                    parametros.Agregar("noh_biztvMotivoRechazo", resultadoOrden.Ordenes(i).EXPLICACION.Substring(0, 499))
                 Else
                     parametros.Agregar("noh_biztvMotivoRechazo", resultadoOrden.Ordenes(i).EXPLICACION)
                 End If
@@ -525,7 +515,7 @@ Public Class Funciones
             Next
 
         Catch ex As Exception
-            GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", "Error Estado Orden: " & ex.Message)
+            GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Error Estado Orden: " & ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -568,7 +558,7 @@ Public Class Funciones
             Next
 
         Catch ex As Exception
-            GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", "Error Estado Tema: " & ex.Message)
+            GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Error Estado Tema: " & ex.Message)
         End Try
     End Sub
 
@@ -579,11 +569,10 @@ Public Class Funciones
     Public Sub RegistrarClientes()
         fecha = FormatDateTime(Now, DateFormat.ShortDate).Replace("-", "").Replace("/", "")
         Dim dst As DataSet
-        Dim resultadoWS As String
 
         Try
             Dim wsServicios = New dbintermedia.Service
-            Dim resultado As New dbintermedia.Resultado
+            Dim resultado As dbintermedia.Resultado
             Dim cliente = New dbintermedia.cliente
             Dim parametros As New BrareTix.Parametros
             dst = objconn.executeSPDatos("BiztvsincClientes", "", BASESOLLETO)
@@ -601,10 +590,9 @@ Public Class Funciones
                 End If
 
             Next
-            resultadoWS = CStr(resultado.ID)
 
         Catch ex As Exception
-            GrabarLog(PathArchivo & "Log_" & fecha.ToString & ".txt", "Error Estado Tema: " & ex.Message)
+            GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Error Estado Tema: " & ex.Message)
         End Try
     End Sub
     ''' <summary>

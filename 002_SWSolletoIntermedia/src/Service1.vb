@@ -66,7 +66,7 @@ Public Class Service1
             Temporizador.Start()
         Catch ex As Exception
 
-            OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", ex.Message.ToString & "" & ex.StackTrace)
+            OBJ.GrabarLog(PathArchivo & "Log_" & fecha & ".txt", ex.Message & "" & ex.StackTrace)
 
             Temporizador = New Timer(30000 + 10000)
             Temporizador.Start()
@@ -101,50 +101,50 @@ Public Class Service1
 
                 '***************************************************************************************************************************
                 'proceso.
-                OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", "Se inicia el proceso del servicio.")
+                OBJ.GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Se inicia el proceso del servicio.")
 
                 ' Steps run in this order; an exception in any one skips the rest until the next
                 ' tick, and only its message is logged.
-                OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", "Voy a registrar nuevos clientes")
+                OBJ.GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Voy a registrar nuevos clientes")
                 OBJ.RegistrarClientes()
-                OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", "Retorno de registrar nuevos clientes")
+                OBJ.GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Retorno de registrar nuevos clientes")
 
-                OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", "Voy a registrar los temas nuevos")
+                OBJ.GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Voy a registrar los temas nuevos")
                 OBJ.Registrar_TEMA()
-                OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", "Retorno de registrar los temas nuevos")
+                OBJ.GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Retorno de registrar los temas nuevos")
 
-                OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", "Voy a consultar el estado de los Temas")
+                OBJ.GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Voy a consultar el estado de los Temas")
                 OBJ.consultarEstadoTemas()
-                OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", "Retorno de consultar el estado de los  Temas")
+                OBJ.GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Retorno de consultar el estado de los  Temas")
 
-                OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", "voy a registrar las nuevas Ordenes")
+                OBJ.GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "voy a registrar las nuevas Ordenes")
                 OBJ.BuscarNuevaOrdenesSolleto()
-                OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", "Retorno registrar las nuevas Ordenes")
+                OBJ.GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Retorno registrar las nuevas Ordenes")
 
-                OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", "voy a Consultar Estado de Ordenes")
+                OBJ.GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "voy a Consultar Estado de Ordenes")
                 OBJ.consultaestadosOrdenes()
-                OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", "Retorno Consultar Estado de Ordenes")
+                OBJ.GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Retorno Consultar Estado de Ordenes")
 
-                OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", "Voy a buscar Nuevas Parrillas")
+                OBJ.GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Voy a buscar Nuevas Parrillas")
                 OBJ.BuscarNuevasParrillas()
-                OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", "retorno de buscar Nuevas Parrillas")
+                OBJ.GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "retorno de buscar Nuevas Parrillas")
 
-                OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", "Voy a buscar nuevos Programas")
+                OBJ.GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Voy a buscar nuevos Programas")
                 OBJ.BuscaProgramas()
-                OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", "Retorno de buscar nuevos Programas")
+                OBJ.GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Retorno de buscar nuevos Programas")
 
-                OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", "Se termina el proceso del servicio.")
+                OBJ.GrabarLog(PathArchivo & "Log_" & fecha & ".txt", "Se termina el proceso del servicio.")
                 '**************************************************************************************************************************
 
                 Temporizador.Enabled = Not Detenido
             Catch ex As Exception
-                OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", ex.Message.ToString)
+                OBJ.GrabarLog(PathArchivo & "Log_" & fecha & ".txt", ex.Message)
                 Temporizador.Enabled = Not Detenido
             End Try
 
 
         Catch ex As Exception
-            OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", ex.Message.ToString)
+            OBJ.GrabarLog(PathArchivo & "Log_" & fecha & ".txt", ex.Message)
             Temporizador.Enabled = Not Detenido
         End Try
     End Sub
