@@ -1,5 +1,5 @@
 ''' <summary>
-''' The library's jobs L1 to L8: Parametros and Libreria as their callers use them.
+''' The library's jobs: Parametros and Libreria as their callers use them.
 ''' </summary>
 Public Class LibreriaTests
 
@@ -17,7 +17,7 @@ Public Class LibreriaTests
     End Function
 
     <Fact>
-    Public Sub L1_Parametros_ArmanLosDocumentosXML()
+    Public Sub Parametros_ArmanLosDocumentosXML()
         Dim p As New BrareTix.Parametros
         p.Agregar("CLT_ID", "5")
         p.Agregar("nota", "a<b")
@@ -42,7 +42,7 @@ Public Class LibreriaTests
     End Sub
 
     <Fact>
-    Public Sub L1_GenerarElementoXML_SinElNodoFalla()
+    Public Sub GenerarElementoXML_SinElNodoFalla()
         Dim p As New BrareTix.Parametros
         Dim doc As New XmlDocument
         p.InicializarXML(doc, "raiz")
@@ -52,7 +52,7 @@ Public Class LibreriaTests
     End Sub
 
     <Fact>
-    Public Sub L2_Rut_SeValidaYSeFormatea()
+    Public Sub Rut_SeValidaYSeFormatea()
         Assert.True(Libreria.ValidarRut("12.345.678-5"))
         Assert.Equal("5", Libreria.CalculaDVRUT("12345678"))
         Assert.Equal("12.345.678-5", Libreria.FormatearRut("123456785"))
@@ -62,7 +62,7 @@ Public Class LibreriaTests
     End Sub
 
     <Fact>
-    Public Sub L2_DigitoVerificador_KCeroYErrores()
+    Public Sub DigitoVerificador_KCeroYErrores()
         ' 11 - (sum Mod 11): 10 is written K, 11 is written 0.
         Assert.Equal("K", Libreria.CalculaDVRUT("10000013"))
         Assert.True(Libreria.ValidarRut("10.000.013-k"))
@@ -78,7 +78,7 @@ Public Class LibreriaTests
     End Sub
 
     <Fact>
-    Public Sub L3_MontosFechasYHoras()
+    Public Sub MontosFechasYHoras()
         Assert.Equal("1.234.568", Libreria.FormatearMonto("1234567.6"))
         Assert.Equal("0", Libreria.FormatearMonto("0"))
         Assert.Equal("", Libreria.FormatearMonto("0.00"))
@@ -114,7 +114,7 @@ Public Class LibreriaTests
     End Function
 
     <Fact>
-    Public Sub L4_MontoEnPalabras()
+    Public Sub MontoEnPalabras()
         Dim doc As New XmlDocument
         doc.LoadXml("<pago><monto>1234.50</monto><monto>7.5</monto><monto>abc</monto></pago>")
         Assert.Equal("-1", Libreria.FormatearMontoEscritoXML(doc, "monto"))
@@ -125,7 +125,7 @@ Public Class LibreriaTests
     End Sub
 
     <Fact>
-    Public Sub L4_Genera_texto_CasosDelEspanol()
+    Public Sub Genera_texto_CasosDelEspanol()
         Assert.Equal("CIEN|", EnPalabras(100))
         Assert.Equal("CIENTO QUINCE|", EnPalabras(115))
         Assert.Equal("QUINIENTOS DIECISEIS|", EnPalabras(516))
@@ -142,7 +142,7 @@ Public Class LibreriaTests
     End Sub
 
     <Fact>
-    Public Sub L5_FormatearDocumentosXML()
+    Public Sub FormatearDocumentosXML()
         Dim x As XmlDataDocument = Documento("<doc><fila><gls_tipo_doc>factura</gls_tipo_doc><fec>15/12/2026</fec><fec2>nada</fec2><nom_moneda>uf</nom_moneda><nombre>AB</nombre><monto>1.234</monto><cenID>0</cenID><rut>123456785</rut><track>1295</track><pago>1234.6</pago><dia>2026-12-15T00:00:00</dia><cod>7</cod></fila></doc>")
         Assert.True(Libreria.FormatDocument(x))
         Assert.True(Libreria.FormatSpecialDate(x, "fec"))
@@ -174,7 +174,7 @@ Public Class LibreriaTests
     End Sub
 
     <Fact>
-    Public Sub L5_ValoresQueNoSeLeen()
+    Public Sub FormatearDocumentosXML_ValoresQueNoSeLeen()
         ' A text longer than the width stops FormatStrings; a non-numeric track stops ConstruirTraking.
         Assert.False(Libreria.FormatStrings(Documento("<d><f><n>ABCDEF</n></f></d>"), "n", 3, " ", BrareTix.Libreria._enuAlign.Right))
         Assert.Equal("-1", Libreria.ConstruirTraking(Documento("<d><f><t>x</t></f></d>"), "t"))
@@ -186,7 +186,7 @@ Public Class LibreriaTests
     End Sub
 
     <Fact>
-    Public Sub L6_DataSetsDeErrorYContexto()
+    Public Sub DataSetsDeErrorYContexto()
         Dim dsError As DataSet
         Try
             Throw New InvalidOperationException("fallo")
@@ -212,7 +212,7 @@ Public Class LibreriaTests
     End Sub
 
     <Fact>
-    Public Sub L6_RevisaErrores_SinErrorYDataSetIlegible()
+    Public Sub RevisaErrores_SinErrorYDataSetIlegible()
         Dim gls, src, ws, met, num As String
         Dim ds As New DataSet
         ds.ReadXml(New StringReader("<r><fila><a>1</a></fila></r>"))
@@ -222,7 +222,7 @@ Public Class LibreriaTests
     End Sub
 
     <Fact>
-    Public Sub L7_CambioDeBase()
+    Public Sub CambioDeBase()
         Assert.Equal("ZZ", Libreria.Dec2Any(1295, 36))
         Assert.Equal(1295L, Libreria.Any2Dec("zz", 36))
         Assert.Equal("1010", Libreria.Dec2Any(10, 2))
@@ -233,7 +233,7 @@ Public Class LibreriaTests
     End Sub
 
     <Fact>
-    Public Sub L8_AyudasDePagina()
+    Public Sub AyudasDePagina()
         Dim pagina As New Page
         Dim boton As New Button With {.CausesValidation = False}
         Libreria.AttachDisableSubmit(pagina, boton, BrareTix.Libreria.EventType.OnClick, "Ya enviado", False)

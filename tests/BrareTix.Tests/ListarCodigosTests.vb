@@ -12,7 +12,7 @@ Public Class TablasDeCodigos
 End Class
 
 ''' <summary>
-''' L9: ListarCodigos fills a DropDownList from the code-table service, and Errores reports the
+''' ListarCodigos fills a DropDownList from the code-table service, and Errores reports the
 ''' service's errors on the page.
 ''' </summary>
 Public Class ListarCodigosTests
@@ -26,7 +26,7 @@ Public Class ListarCodigosTests
     End Function
 
     <Fact>
-    Public Sub L9_ListarCodigos_LlenaLaLista()
+    Public Sub ListarCodigos_LlenaLaLista()
         Dim lista As New DropDownList
         Libreria.ListarCodigos("App", "Codigos", "s1", Nothing, Mensaje, "REGION", lista, "cod_glosa", "Seleccione", "8")
         Assert.Equal("=Seleccione,2=Antofagasta,13=Metropolitana,5=Valparaiso", Items(lista))
@@ -34,7 +34,7 @@ Public Class ListarCodigosTests
     End Sub
 
     <Fact>
-    Public Sub L9_TipoDesconocido_SeMuestraElErrorYLaListaQueda()
+    Public Sub ListarCodigos_TipoDesconocido_SeMuestraElErrorYLaListaQueda()
         Dim lista As New DropDownList
         lista.Items.Add("previo")
         Libreria.ListarCodigos("App", "Codigos", "s1", Nothing, Mensaje, "PAIS", lista)
@@ -44,7 +44,7 @@ Public Class ListarCodigosTests
     End Sub
 
     <Fact>
-    Public Sub L9_UnSoloItem_SeMuestraEnLaEtiqueta()
+    Public Sub ListarCodigos_UnSoloItem_SeMuestraEnLaEtiqueta()
         Dim lista As New DropDownList
         Dim etiqueta As New Label With {.Visible = False}
         Libreria.ListarCodigos("App", "Codigos", "s1", Nothing, Mensaje, "REGION", lista, SoloVan:="13", CampoValor:="cod_glosa", CampoTexto:="cod_codigo", lblLista:=etiqueta)
@@ -55,7 +55,7 @@ Public Class ListarCodigosTests
     End Sub
 
     <Fact>
-    Public Sub L9_RevisarErrores_DevuelveElCodigo()
+    Public Sub RevisarErrores_DevuelveElCodigo()
         Dim errores As New BrareTix.Errores
         Dim ds As DataSet = Libreria.ComponeMensajeError("sin saldo", "src", "tgt", "ws", "met", "12")
         Assert.Equal(12, errores.RevisarErrores(ds, Mensaje, Nothing, "Caja", "Pagos", False))

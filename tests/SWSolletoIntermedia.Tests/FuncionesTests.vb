@@ -1,5 +1,5 @@
 ''' <summary>
-''' The sync service's jobs S1 to S10, each run as the service runs it, against the stand-ins.
+''' The sync service's jobs, each run as the service runs it, against the stand-ins.
 ''' Each test works on rows of its own.
 ''' </summary>
 Public Class FuncionesTests
@@ -28,7 +28,7 @@ Public Class FuncionesTests
     End Sub
 
     <Fact>
-    Public Sub S1_ElServicio_EsperaSincronizaCadaIntervaloYSeDetiene()
+    Public Sub ElServicio_EsperaSincronizaCadaIntervaloYSeDetiene()
         Dim carpeta As String = Path.Combine(E.Carpeta, "servicio")
         Directory.CreateDirectory(carpeta)
         For Each archivo As String In {"SWSolletoIntermedia.exe", "BrareTix.dll"}
@@ -79,7 +79,7 @@ Public Class FuncionesTests
     End Sub
 
     <Fact>
-    Public Sub S2_RegistrarClientes_LosEnviaYLosMarca()
+    Public Sub RegistrarClientes_LosEnviaYLosMarca()
         Entorno.Fila(Base, "Clientes", "EQUIVALENCIA", "S2", "CLT_RUT", "11111111-1", "CLT_RAZON_SOCIAL", "Uno", "COMPANIA", "4", "ENVIADO", "0")
         E.Ejecutar("RegistrarClientes")
         Assert.Equal("S2", Entorno.Dato(Intermedia, "Clientes", "CLT_RUT", "11111111-1", "EQUIVALENCIA"))
@@ -92,7 +92,7 @@ Public Class FuncionesTests
     End Sub
 
     <Fact>
-    Public Sub S3_Registrar_TEMA_PublicaLosDelClienteRegistrado()
+    Public Sub Registrar_TEMA_PublicaLosDelClienteRegistrado()
         ClienteRegistrado("22222222-2", "4")
         For Each tema As String() In {New String() {"S3A", "22222222-2"}, New String() {"S3B", "33333333-3"}}
             Entorno.Fila(Base, "Temas", "EQUIVALENCIA", tema(0), "CLT_RUT", tema(1), "TMA_DURACION", "30", "TMA_GLOSA", "Glosa " & tema(0), "TMA_COOPERADO", "0", "COMPANIA", "4", "ENVIADO", "0")
@@ -107,7 +107,7 @@ Public Class FuncionesTests
     End Sub
 
     <Fact>
-    Public Sub S4_consultarEstadoTemas_GuardaLosCodigosDeAmbasCompanias()
+    Public Sub consultarEstadoTemas_GuardaLosCodigosDeAmbasCompanias()
         For Each tema As String() In {New String() {"S4A", "4", "MT90001"}, New String() {"S4B", "6", "MT90002"}}
             Entorno.Fila(Base, "Temas", "EQUIVALENCIA", tema(0), "COMPANIA", tema(1), "ENVIADO", "1")
             Entorno.Fila(Intermedia, "Temas", "EQUIVALENCIA", tema(0), "COMPANIA", tema(1), "TMA_COD_MEGATIME", tema(2), "LEIDO", "0",
@@ -121,7 +121,7 @@ Public Class FuncionesTests
     End Sub
 
     <Fact>
-    Public Sub S5_BuscarNuevaOrdenesSolleto_PublicaLaOrdenConSusDetalles()
+    Public Sub BuscarNuevaOrdenesSolleto_PublicaLaOrdenConSusDetalles()
         ClienteRegistrado("44444444-4", "4")
         Orden("S5A-2", "2", "44444444-4")
         Detalle("S5A", "1")
@@ -135,7 +135,7 @@ Public Class FuncionesTests
     End Sub
 
     <Fact>
-    Public Sub S5_OrdenesQueNoSePublican()
+    Public Sub BuscarNuevaOrdenesSolleto_OrdenesQueNoSePublican()
         ClienteRegistrado("55555555-5", "4")
         ' Already held by the service: marked as sent all the same.
         Orden("S5B-1", "1", "55555555-5")
@@ -162,7 +162,7 @@ Public Class FuncionesTests
     End Sub
 
     <Fact>
-    Public Sub S6_consultaestadosOrdenes_GuardaEstadoYMotivo()
+    Public Sub consultaestadosOrdenes_GuardaEstadoYMotivo()
         Dim motivo As New String("x"c, 600)
         For Each orden As String() In {New String() {"S6A-1", "4"}, New String() {"S6B-2", "6"}}
             Entorno.Fila(Base, "Ordenes", "ORD_NRO", orden(0), "order_version", orden(0).Substring(4), "COMPANIA", orden(1), "ENVIADO", "1")
@@ -182,7 +182,7 @@ Public Class FuncionesTests
     End Sub
 
     <Fact>
-    Public Sub S7_BuscarNuevasParrillas_GuardaYConfirmaSoloLasGuardadas()
+    Public Sub BuscarNuevasParrillas_GuardaYConfirmaSoloLasGuardadas()
         Entorno.Fila(Intermedia, "Parrillas", "COMPANIA", "4", "LEIDO", "0", "PARRID", "7001", "PARR_CANAL", "Canal S7", "PARR_FEC_DESDE", "2026-12-21T00:00:00")
         Entorno.Fila(Intermedia, "DetallesParrilla", "PARRID", "7001", "DET_PARRID", "70011", "PRG_CODMEGATIME", "P7", "DET_PARR_HORA_INI", "2026-12-21T21:00:00")
         ' Without its ID the grid can't be stored: status 1, and the service is not told.
@@ -196,7 +196,7 @@ Public Class FuncionesTests
     End Sub
 
     <Fact>
-    Public Sub S8_BuscaProgramas_LlevaLosProgramasALaBase()
+    Public Sub BuscaProgramas_LlevaLosProgramasALaBase()
         Entorno.Fila(Intermedia, "Programas", "COMPANIA", "4", "PRG_CODMEGATIME", "S8", "PRG_NOMBRE", "Programa S8", "CANAL", "Canal 4")
         Entorno.Fila(Intermedia, "Programas", "COMPANIA", "9", "PRG_CODMEGATIME", "S8-9", "PRG_NOMBRE", "Otra compania")
         E.Ejecutar("BuscaProgramas")
@@ -205,7 +205,7 @@ Public Class FuncionesTests
     End Sub
 
     <Fact>
-    Public Sub S9_GrabarLog_AgregaLineasConFechaYHora()
+    Public Sub GrabarLog_AgregaLineasConFechaYHora()
         Dim archivo As String = Path.Combine(E.Carpeta, "S9.txt")
         E.Ejecutar("GrabarLog", archivo, "primera")
         E.Ejecutar("GrabarLog", archivo, "segunda")
@@ -216,13 +216,13 @@ Public Class FuncionesTests
     End Sub
 
     <Fact>
-    Public Sub S9_GrabarLog_SinPoderEscribir_UsaElArchivoDeErrores()
+    Public Sub GrabarLog_SinPoderEscribir_UsaElArchivoDeErrores()
         E.Ejecutar("GrabarLog", Path.Combine(E.Carpeta, "no", "existe", "log.txt"), "perdido")
         Assert.StartsWith("Error inesperado:  ", File.ReadAllText(Path.Combine(E.Carpeta, "Errores.txt")))
     End Sub
 
     <Fact>
-    Public Sub S10_Instalador_InstalaElServicioComoNetworkService()
+    Public Sub Instalador_InstalaElServicioComoNetworkService()
         Using instalador As New SWSolletoIntermedia.Instalador, transaccion As New Configuration.Install.TransactedInstaller
             transaccion.Installers.Add(instalador)
             transaccion.Context = New Configuration.Install.InstallContext(Nothing, New String() {"/assemblypath=" & Path.Combine(Entorno.Salida, "SWSolletoIntermedia.exe")})
