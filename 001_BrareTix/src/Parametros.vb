@@ -33,7 +33,6 @@ Public Class Elemento
     Public Sub New(ByVal Nombre As String, ByVal Valor As String, ByVal ArregloAtrib As ArrayList)
         Me.Nombre = Nombre
         Me.Valor = Valor
-        Me.ArregloAtrib = New ArrayList()
         Me.ArregloAtrib = CType(ArregloAtrib.Clone(), ArrayList)
     End Sub
 End Class
