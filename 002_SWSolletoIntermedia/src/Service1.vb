@@ -66,7 +66,7 @@ Public Class Service1
             Temporizador.Start()
         Catch ex As Exception
 
-            OBJ.GrabarLog(PathArchivo & "Log_" & fecha & ".txt", ex.Message & "" & ex.StackTrace)
+            OBJ.GrabarLog(PathArchivo & "Log_" & fecha.ToString() & ".txt", ex.Message & "" & ex.StackTrace)
 
             Temporizador = New Timer(30000 + 10000)
             Temporizador.Start()
